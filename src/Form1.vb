@@ -1,0 +1,17 @@
+Imports MicroFour.StrataFrame
+Imports MicroFour.StrataFrame.Business
+
+Imports MicroFour.StrataFrame.UI.Windows.Forms
+Imports MicroFour.StrataFrame.UI.Windows.Forms.Controls
+
+Public Class Form1
+    Inherits StandardForm
+
+    Private Sub ToolStripMenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem8.Click
+        ' SetConnections runs only when ShowAvailableConnectionStrings returns True; otherwise
+        ' this handler changes nothing.
+        If MicroFour.StrataFrame.Data.ConnectionManager.ShowAvailableConnectionStrings Then
+            MicroFour.StrataFrame.Data.ConnectionManager.SetConnections()
+        End If
+    End Sub
+End Class
