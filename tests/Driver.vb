@@ -52,6 +52,19 @@ Module Driver
         End If
     End Sub
 
+    ''' <summary>Gives the program a new user's empty application data folder, as at the first start.</summary>
+    Sub NewUser()
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName)
+    End Sub
+
+    ''' <summary>The first start's connection dialog: OK keeps its string.</summary>
+    Public ReadOnly Connection As (String, Action(Of Form)) = ("ErrorSample Connection", Sub(f) Fill(f, "OK"))
+
+    ''' <summary>Chooses the item of Form1's menus once the step is done, as the dialog it opens would stop the timer.</summary>
+    Function Choose(ByVal item As String) As (String, Action(Of Form))
+        Return ("Form1", Sub(f) f.BeginInvoke(New Action(AddressOf f.MainMenuStrip.Items.Cast(Of ToolStripMenuItem).SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)).First(Function(m) m.Text = item).PerformClick)))
+    End Function
+
     Function Login(ByVal user As String, ByVal password As String) As (String, Action(Of Form))
         Return ("Login", Sub(f) Fill(f, "OK", user, password))
     End Function

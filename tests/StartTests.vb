@@ -2,7 +2,8 @@ Public Class StartTests
     <Fact>
     Sub LoginOpensForm1AndClosingItEndsTheProgram()
         Dim main As Form = Nothing
-        Run(Login("Administrator", "admin"), ("Form1", Sub(f)
+        NewUser()
+        Run(Connection, Login("Administrator", "admin"), ("Form1", Sub(f)
             main = f
             Assert.Equal({"&File", "&Windows", "&Help"}, f.MainMenuStrip.Items.Cast(Of ToolStripItem).Select(Function(i) i.Text))
             f.Close()
@@ -12,7 +13,8 @@ Public Class StartTests
 
     <Fact>
     Sub LoginRefusesAWrongPasswordAndCancelEndsTheProgram()
-        Run(("Login", Sub(f)
+        NewUser()
+        Run(Connection, ("Login", Sub(f)
             Fill(f, "OK", "Administrator", "wrong")
             Assert.Equal("Wrong user name or password.", Message(f))
             Assert.Equal(DialogResult.None, f.DialogResult)
