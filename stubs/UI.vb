@@ -40,7 +40,14 @@ Namespace MicroFour.StrataFrame.UI
                 panel.Controls.Add(buttons)
                 buttons.Controls.Add(ok)
                 AddHandler ok.Click, Sub()
-                                         message.Text = check()
+                                         Try
+                                             message.Text = check()
+                                         Catch ex As Exception
+                                             ' Handed to the unhandled exception handling as the message loop does on Windows;
+                                             ' Mono's lets an exception from a click made with a key escape and end the program.
+                                             System.Windows.Forms.Application.OnThreadException(ex)
+                                             Return
+                                         End Try
                                          If message.Text = "" Then f.DialogResult = DialogResult.OK
                                      End Sub
                 f.AcceptButton = ok
