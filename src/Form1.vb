@@ -14,4 +14,9 @@ Public Class Form1
             MicroFour.StrataFrame.Data.ConnectionManager.SetConnections()
         End If
     End Sub
+
+    Private Sub ToolStripMenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem9.Click
+        ' Closing the main form ends the program, as the gateway is not shown again.
+        Me.Close()
+    End Sub
 End Class

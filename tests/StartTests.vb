@@ -21,4 +21,10 @@ Public Class StartTests
             Fill(f, "Cancel")
         End Sub))
     End Sub
+
+    <Fact>
+    Sub FileExitEndsTheProgram()
+        NewUser()
+        Run(Connection, Login("Administrator", "admin"), Choose("E&xit"))
+    End Sub
 End Class
