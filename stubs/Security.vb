@@ -12,14 +12,8 @@ Namespace MicroFour.StrataFrame.Security
     End Enum
 
     Public Class PermissionInfo
-        Public ReadOnly Property Action As PermissionAction
-        Public ReadOnly Property Message As String
-        Public ReadOnly Property DeniedAction As DeniedActions
-
+        ''' <summary>No control of the program asks for a permission, so nothing reads these values.</summary>
         Public Sub New(ByVal action As PermissionAction, ByVal message As String, ByVal deniedAction As DeniedActions)
-            Me.Action = action
-            Me.Message = message
-            Me.DeniedAction = deniedAction
         End Sub
     End Class
 
