@@ -94,14 +94,14 @@ Public NotInheritable Class AppMain
 
         'set the admin user information so it is always known to the system
         SecurityBasics.AdministratorUserName = "Administrator"
-        SecurityBasics.AdministratorPassword = "admin"
+        SecurityBasics.AdministratorPassword = System.Configuration.ConfigurationManager.AppSettings("AdministratorPassword")
         ' Keep this key different from the security maintenance user's key below so the two
         ' built-in accounts stay distinct.
         SecurityBasics.AdministratorUserPk = -1 'initialize with a non-zero value
 
         'set the Security User info so it is always known to the system
         SecurityBasics.SecurityMaintenanceUserName = "SecurityUser"
-        SecurityBasics.SecurityMaintenancePassword = "mySecurityUserPass1"
+        SecurityBasics.SecurityMaintenancePassword = System.Configuration.ConfigurationManager.AppSettings("SecurityMaintenancePassword")
         ' Keep this key different from the administrator's key above.
         SecurityBasics.SecurityMaintenanceUserPk = -2 'initialize with a non-zero value
 

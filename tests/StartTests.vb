@@ -23,6 +23,28 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Sub TheBuiltInAccountsLogOnWithThePasswordsOfTheAppConfig()
+        ' A deployment whose app config gives other passwords, in a domain of its own: Mono's RefreshSection reads no file again.
+        Dim setup = AppDomain.CurrentDomain.SetupInformation, config = IO.File.ReadAllText(setup.ConfigurationFile)
+        setup.ConfigurationFile = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(setup.ConfigurationFile, config.Replace("value=""admin""", "value=""changed""").Replace("value=""mySecurityUserPass1""", "value=""changed too"""))
+        Dim domain = AppDomain.CreateDomain("Other passwords", Nothing, setup)
+        Try
+            domain.DoCallBack(AddressOf LogOnWithTheChangedPasswords)
+        Finally
+            AppDomain.Unload(domain)
+            IO.File.Delete(setup.ConfigurationFile)
+        End Try
+    End Sub
+
+    Shared Sub LogOnWithTheChangedPasswords()
+        For Each account In {Login("Administrator", "changed"), Login("SecurityUser", "changed too")}
+            NewUser()
+            Run(Connection, account, ("Form1", Sub(f) f.Close()))
+        Next
+    End Sub
+
+    <Fact>
     Sub FileExitEndsTheProgram()
         NewUser()
         Run(Connection, Login("Administrator", "admin"), Choose("E&xit"))
