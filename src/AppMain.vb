@@ -82,9 +82,9 @@ Public NotInheritable Class AppMain
         'load the security preferences and set the global variables from them.
         BusinessObjects.SFSPreferencesBO.RetrieveSecurityPreferences()
 
-        'need to set the security keys before calling auth methods.  let's set them here,
-        'but feel free to put them in app config or a setting file in a real system.
-        SecurityBasics.SetSecurityKeyAndVectorForUserAuthentication("MySecurityKey")
+        'need to set the security keys before calling auth methods.  they are read from the app config,
+        'so that each system sets its own.
+        SecurityBasics.SetSecurityKeyAndVectorForUserAuthentication(System.Configuration.ConfigurationManager.AppSettings("SecurityKey"))
 
         'turn on long session listening to reset timer
         SessionLock.StartSessionMonitoring()
