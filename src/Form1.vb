@@ -7,7 +7,7 @@ Imports MicroFour.StrataFrame.UI.Windows.Forms.Controls
 Public Class Form1
     Inherits StandardForm
 
-    Private Sub ToolStripMenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem8.Click
+    Private Sub DatabaseConnectionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DatabaseConnectionToolStripMenuItem.Click
         ' SetConnections runs only when ShowAvailableConnectionStrings returns True; otherwise
         ' this handler changes nothing.
         If MicroFour.StrataFrame.Data.ConnectionManager.ShowAvailableConnectionStrings Then
@@ -15,7 +15,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem9.Click
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
         ' Closing the main form ends the program, as the gateway is not shown again.
         Me.Close()
     End Sub
